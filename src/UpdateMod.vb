@@ -2,6 +2,10 @@ Imports System.IO
 Imports System.Net
 
 Public Class UpdateMod
+    ''' <summary>
+    ''' Моды, которые нужно обновить
+    ''' </summary>
+    Public Mods As New List(Of Modification)
     Private WithEvents wc As New WebClient
     Private WithEvents wc2 As New WebClient
     Private curentModIndex As Integer = -1
