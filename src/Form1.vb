@@ -65,6 +65,7 @@ Public Class Form1
         Me.Icon = My.Resources.favicon
 
         GameDir = readIni("WoTMM", "GameDir")
+        If readIni("WoTMM", "ModsDir") <> "0" Then ModsDir = readIni("WoTMM", "ModsDir")
 
         '==========================================================================================================================
         'Проверка наличия пути к игре..если нет или не правильно, то повтор до тех пор пока мы не укажем верный путь   

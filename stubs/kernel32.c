@@ -3,6 +3,10 @@
  * GetPrivateProfileStringA and WritePrivateProfileStringA (ini files: sections and keys are
  * case-insensitive, a backslash in the path is a folder separator) and CreateHardLink
  * (UTF-16 paths, made with link()). Built as libkernel32.so beside the program.
+ *
+ * Mono hands a VB `ByVal String` to an A function as a UTF-8 buffer and, after the call,
+ * reads back as many bytes as the string has characters. For text beyond ASCII those bytes
+ * end inside a character and Mono throws, so fit_back() leaves whole characters there.
  */
 #include <ctype.h>
 #include <stdio.h>
@@ -27,6 +31,32 @@ static char *trim(char *s)
     while (end > s && isspace((unsigned char)end[-1]))
         *--end = 0;
     return s;
+}
+
+/* Makes the first (length in UTF-16 units) bytes of s whole UTF-8 characters. */
+static void fit_back(const char *text)
+{
+    char *s = (char *)text;
+    size_t units = 0, bytes, i = 0;
+    if (!s)
+        return;
+    bytes = strlen(s);
+    while (i < bytes) {
+        unsigned char c = s[i];
+        size_t len = c < 0x80 ? 1 : c < 0xE0 ? 2 : c < 0xF0 ? 3 : 4;
+        units += len == 4 ? 2 : 1;
+        i += len;
+    }
+    if (units == bytes)
+        return;
+    for (i = 0; i < units;) {
+        unsigned char c = s[i];
+        size_t len = c < 0x80 ? 1 : c < 0xE0 ? 2 : c < 0xF0 ? 3 : 4;
+        if (i + len > units)
+            break;
+        i += len;
+    }
+    memset(s + i, '?', units - i);
 }
 
 /* The whole file as lines, or NULL lines for a missing file. */
@@ -101,12 +131,9 @@ unsigned int GetPrivateProfileStringA(const char *section, const char *key, cons
             break;
         }
     }
-    if (size == 0) {
-        free_lines(lines, count);
-        return 0;
-    }
     snprintf(result, size, "%s", value);
     free_lines(lines, count);
+    fit_back(section), fit_back(key), fit_back(def), fit_back(file);
     return strlen(result);
 }
 
@@ -150,6 +177,7 @@ int WritePrivateProfileStringA(const char *section, const char *key, const char 
     }
     fclose(f);
     free_lines(lines, count);
+    fit_back(section), fit_back(key), fit_back(value), fit_back(file);
     return 1;
 }
 

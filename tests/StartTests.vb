@@ -1,0 +1,16 @@
+Public Class StartTests
+    <Fact>
+    Sub Form1_starts_with_the_game_version_and_the_mods()
+        NewWorkDir()
+        MakeMod("Первый мод", group:=1)
+        MakeMod("Второй мод", group:=2)
+        Dim main As Form1 = StartForm1(fresh:=False)
+
+        Assert.Equal("Версия игры: 0.9.15. Номер сборки: 1234.", main.MyGameVersion.Text)
+        Assert.Contains(" #1", main.Text)
+        Assert.Equal({"Второй мод", "Первый мод"}, main.myListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+        Assert.Equal("0/2 модов включено.", main.MyModsEnabled.Text)
+        Assert.True(Directory.Exists(ListsDir) AndAlso Directory.Exists(TempFolder))
+        Assert.True(File.Exists("Исключения.xml"))
+    End Sub
+End Class
