@@ -81,7 +81,7 @@ Module Harness
         AddHandler timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If before.Contains(f) OrElse Not f.Visible Then Continue For
+                    If before.Contains(f) OrElse Not f.Visible OrElse Not f.Modal Then Continue For
                     before.Add(f)
                     seen.Add(f.Text & ": " & WindowMessage(f))
                     If onWindow IsNot Nothing Then

@@ -13,4 +13,25 @@ Public Class StartTests
         Assert.True(Directory.Exists(ListsDir) AndAlso Directory.Exists(TempFolder))
         Assert.True(File.Exists("Исключения.xml"))
     End Sub
+
+    <Fact>
+    Sub First_run_without_a_game_folder_asks_for_it()
+        NewWorkDir()
+        saveIni("WoTMM", "GameDir", "")
+        saveIni("WoTMM", "FirstRun", "0")
+        Dim seen As New List(Of String)
+        Answering(DialogResult.OK, Sub() StartForm1(fresh:=False),
+                  Sub(f)
+                      If AllControls(f).Any(Function(c) c.GetType().Name = "FolderBrowserTreeView") Then
+                          AnswerPath(f, Path.Combine(WorkDir, "game"))
+                      Else
+                          seen.Add(WindowMessage(f))
+                          AllControls(f).OfType(Of Button)().First().PerformClick()
+                      End If
+                  End Sub)
+
+        Assert.Equal("Выберите папку с игрой", seen(0))
+        Assert.Equal(Path.Combine(WorkDir, "game"), readIni("WoTMM", "GameDir"))
+        Assert.Equal("false", readIni("WoTMM", "FirstRun"))
+    End Sub
 End Class
