@@ -43,6 +43,8 @@ Public Class FormExceptions
         If Not loading Then
             ignors(CheckedListBox1.SelectedIndex).name = TextBox1.Text
             CheckedListBox1.Items(CheckedListBox1.SelectedIndex) = TextBox1.Text
+            ' Under Mono a replaced item loses its tick, so it is set again from the entry.
+            CheckedListBox1.SetItemChecked(CheckedListBox1.SelectedIndex, ignors(CheckedListBox1.SelectedIndex).checked)
         End If
     End Sub
 
