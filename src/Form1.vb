@@ -710,6 +710,7 @@ Public Class Form1
         ' если нет каталога или нет его содержимого то создаем его заново. Или смотрим  на boolErrors
         If Not Directory.Exists(verDir) Then
 
+            conflictsMod.Clear()
             If CBool(readIni("WoTMM", "handlingConflicts")) Then
 
                 Dim conf As New FormConflicts
