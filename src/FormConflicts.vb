@@ -22,7 +22,7 @@ Public Class FormConflicts
 
         refreshConflicts()
         refreshListMod()
-        If conflictsMod.Count = 0 Then Close()
+        If conflictsMod.Count = 0 Then BeginInvoke(New MethodInvoker(AddressOf Close))
 
 
     End Sub
