@@ -55,7 +55,7 @@ Public Class Form2
                 zip.Dispose()
             End Using
             ' This is set whether or not the archive held such a folder.
-            Mod_ResModsPath.Text = Path.Combine(toDir, "Resources")
+            Mod_ResModsPath.Text = Path.Combine(toDir, "resources")
             If File.Exists(Path.Combine(toDir, "image.jpg")) Then
                 Mod_ImagePath.Text = Path.Combine(toDir, "image.jpg")
             End If
