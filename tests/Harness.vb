@@ -128,3 +128,37 @@ Module DialogAnswers
         End If
     End Sub
 End Module
+
+''' <summary>Answers for the windows that a form opened from Form1's menu opens in turn.</summary>
+Module FormDriving
+    ''' <summary>
+    ''' An onWindow for Answering that tells the windows apart: the program's own forms go to
+    ''' drive; a file or folder dialog gets the next of paths; a message box gets the button named
+    ''' by the next of buttons when it has such a button (that answer is then used up), else its
+    ''' first button. Each answer runs after the timer's tick, since Mono's timer does not tick
+    ''' while a tick runs, and so would not see the windows that the answer opens. A program form
+    ''' still open when drive ends (for example after an exception, which BeginInvoke drops) is
+    ''' closed.
+    ''' </summary>
+    Function Driving(ByVal drive As Action(Of Form), Optional ByVal paths As String() = Nothing, Optional ByVal buttons As String() = Nothing) As Action(Of Form)
+        Dim pathQueue As New Queue(Of String)(If(paths, {}))
+        Dim buttonQueue As New Queue(Of String)(If(buttons, {}))
+        Return Sub(f) f.BeginInvoke(
+            Sub()
+                If f.GetType().Assembly Is GetType(Form1).Assembly Then
+                    Try
+                        drive(f)
+                    Finally
+                        If f.Visible Then f.Close()
+                    End Try
+                ElseIf f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) Is Nothing Then
+                    AnswerPath(f, pathQueue.Dequeue())
+                Else
+                    Dim all As List(Of Button) = AllControls(f).OfType(Of Button)().ToList()
+                    Dim named As Button = all.FirstOrDefault(Function(b) buttonQueue.Count > 0 AndAlso b.Text = buttonQueue.Peek())
+                    If named IsNot Nothing Then buttonQueue.Dequeue()
+                    Call If(named, all.First()).PerformClick()
+                End If
+            End Sub)
+    End Function
+End Module
