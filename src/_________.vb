@@ -80,7 +80,7 @@ Module Остальное
     End Function
 
     ' Сохраняем список модов в файл
-    Public Sub saveList(ByRef razdel As String, ByRef param As Object, ByRef znach As String, ByVal file As String)
+    Public Sub saveList(ByRef razdel As String, ByRef param As Object, ByVal znach As String, ByVal file As String)
         WritePrivateProfileString(razdel, param, znach, file) 'Сохраняем в файл
     End Sub
 
