@@ -135,10 +135,10 @@ Module FormDriving
     ''' An onWindow for Answering that tells the windows apart: the program's own forms go to
     ''' drive; a file or folder dialog gets the next of paths; a message box gets the button named
     ''' by the next of buttons when it has such a button (that answer is then used up), else its
-    ''' first button. Each answer runs after the timer's tick, since Mono's timer does not tick
-    ''' while a tick runs, and so would not see the windows that the answer opens. A program form
-    ''' still open when drive ends (for example after an exception, which BeginInvoke drops) is
-    ''' closed.
+    ''' last button (OK, else No or Cancel: an unexpected question is declined). Each answer runs
+    ''' after the timer's tick, since Mono's timer does not tick while a tick runs, and so would
+    ''' not see the windows that the answer opens. A program form still open when drive ends (for
+    ''' example after an exception, which BeginInvoke drops) is closed.
     ''' </summary>
     Function Driving(ByVal drive As Action(Of Form), Optional ByVal paths As String() = Nothing, Optional ByVal buttons As String() = Nothing) As Action(Of Form)
         Dim pathQueue As New Queue(Of String)(If(paths, {}))
@@ -157,7 +157,7 @@ Module FormDriving
                     Dim all As List(Of Button) = AllControls(f).OfType(Of Button)().ToList()
                     Dim named As Button = all.FirstOrDefault(Function(b) buttonQueue.Count > 0 AndAlso b.Text = buttonQueue.Peek())
                     If named IsNot Nothing Then buttonQueue.Dequeue()
-                    Call If(named, all.First()).PerformClick()
+                    Call If(named, all.Last()).PerformClick()
                 End If
             End Sub)
     End Function
