@@ -57,7 +57,7 @@ Module Остальное
     ''' Settings live in options.ini next to the executable. readIni returns "0" for a missing
     ''' key.
     ''' </summary>
-    Public Sub saveIni(ByRef razdel As String, ByRef param As Object, ByRef znach As String)
+    Public Sub saveIni(ByRef razdel As String, ByRef param As Object, ByVal znach As String)
         WritePrivateProfileString(razdel, param, znach, Application.StartupPath + "\options.ini") 'Сохраняем в файл
     End Sub
 

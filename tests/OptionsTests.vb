@@ -30,6 +30,7 @@ Public Class OptionsTests
 
         Answering(DialogResult.OK, Sub() main.ChangeWoTPathMenuItem.PerformClick(), Sub(f) AnswerPath(f, otherGame))
         Answering(DialogResult.OK, Sub() main.ИзменитьПутьДоПапкиМодовToolStripMenuItem.PerformClick(), Sub(f) AnswerPath(f, otherMods))
+        Assert.Equal(otherMods, ModsDir)
 
         main = StartForm1(fresh:=False)
         Assert.Equal("Версия игры: 0.9.16. Номер сборки: 77.", main.MyGameVersion.Text)
