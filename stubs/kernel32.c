@@ -33,6 +33,12 @@ static char *trim(char *s)
     return s;
 }
 
+/* Bytes of the UTF-8 character that starts with c. */
+static size_t char_len(unsigned char c)
+{
+    return c < 0x80 ? 1 : c < 0xE0 ? 2 : c < 0xF0 ? 3 : 4;
+}
+
 /* Makes the first (length in UTF-16 units) bytes of s whole UTF-8 characters. */
 static void fit_back(const char *text)
 {
@@ -41,21 +47,12 @@ static void fit_back(const char *text)
     if (!s)
         return;
     bytes = strlen(s);
-    while (i < bytes) {
-        unsigned char c = s[i];
-        size_t len = c < 0x80 ? 1 : c < 0xE0 ? 2 : c < 0xF0 ? 3 : 4;
-        units += len == 4 ? 2 : 1;
-        i += len;
-    }
+    for (; i < bytes; i += char_len(s[i]))
+        units += char_len(s[i]) == 4 ? 2 : 1;
     if (units == bytes)
         return;
-    for (i = 0; i < units;) {
-        unsigned char c = s[i];
-        size_t len = c < 0x80 ? 1 : c < 0xE0 ? 2 : c < 0xF0 ? 3 : 4;
-        if (i + len > units)
-            break;
-        i += len;
-    }
+    for (i = 0; i < units && i + char_len(s[i]) <= units; i += char_len(s[i]))
+        ;
     memset(s + i, '?', units - i);
 }
 

@@ -103,6 +103,16 @@ Module Harness
         Return seen
     End Function
 
+    ''' <summary>The item of a list view with that text.</summary>
+    Function Item(ByVal view As ListView, ByVal name As String) As ListViewItem
+        Return view.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = name)
+    End Function
+
+    ''' <summary>The texts of the main window's mod list, sorted.</summary>
+    Function Shown(ByVal main As Form1) As String()
+        Return main.myListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
+    End Function
+
     Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function

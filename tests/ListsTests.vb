@@ -1,8 +1,4 @@
 Public Class ListsTests
-    Private Shared Function Item(ByVal view As ListView, ByVal name As String) As ListViewItem
-        Return view.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = name)
-    End Function
-
     <Fact>
     Sub Lists_build_show_save_open_enable_and_delete_a_list()
         NewWorkDir()

@@ -2,14 +2,6 @@ Imports System.Reflection
 Imports Ionic.Zip
 
 Public Class ModListTests
-    Private Shared Function Shown(ByVal main As Form1) As String()
-        Return main.myListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
-    End Function
-
-    Private Shared Function Item(ByVal main As Form1, ByVal name As String) As ListViewItem
-        Return main.myListView.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = name)
-    End Function
-
     Private Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {target, e})
     End Sub
@@ -24,7 +16,7 @@ Public Class ModListTests
 
         Assert.Equal({"Звук", "Прицел"}, Shown(main))
         Assert.Equal("1/2 модов включено.", main.MyModsEnabled.Text)
-        Dim sight As ListViewItem = Item(main, "Прицел"), sound As ListViewItem = Item(main, "Звук")
+        Dim sight As ListViewItem = Item(main.myListView, "Прицел"), sound As ListViewItem = Item(main.myListView, "Звук")
         Assert.Equal("Прицелы", sight.Group.Header)
         Assert.Equal("Звуки", sound.Group.Header)
         Dim enabledPixel As Color = CType(main.ImageList1.Images(sight.ImageIndex), Bitmap).GetPixel(24, 24)
@@ -94,7 +86,7 @@ Public Class ModListTests
         End Using
         Dim main As Form1 = StartForm1(fresh:=False)
 
-        Item(main, "Мод").Selected = True
+        Item(main.myListView, "Мод").Selected = True
         Application.DoEvents()
         Assert.True(main.MyGroupBox.Visible)
         Assert.Equal("Мод (2.5)", main.MyModName.Text)
@@ -132,7 +124,7 @@ Public Class ModListTests
         MakeMod("Второй")
         Dim main As Form1 = StartForm1(fresh:=False)
 
-        Item(main, "Первый").Selected = True
+        Item(main.myListView, "Первый").Selected = True
         main.MyButtonEnabled.PerformClick()
         Assert.Equal("True", readIni2("Первый", "Enabled"))
         Assert.Equal("1/2 модов включено.", main.MyModsEnabled.Text)
@@ -153,7 +145,7 @@ Public Class ModListTests
         Dim file As String = MakeMod("Лишний")
         Dim main As Form1 = StartForm1(fresh:=False)
         Dim pressDelete As Action = Sub()
-                                        Item(main, "Лишний").Selected = True
+                                        Item(main.myListView, "Лишний").Selected = True
                                         Raise(main, "myListView_KeyUp", New KeyEventArgs(Keys.Delete))
                                     End Sub
 

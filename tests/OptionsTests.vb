@@ -34,7 +34,7 @@ Public Class OptionsTests
 
         main = StartForm1(fresh:=False)
         Assert.Equal("Версия игры: 0.9.16. Номер сборки: 77.", main.MyGameVersion.Text)
-        Assert.Equal({"Другой мод"}, main.myListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+        Assert.Equal({"Другой мод"}, Shown(main))
     End Sub
 
     <Fact>

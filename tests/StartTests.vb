@@ -8,7 +8,7 @@ Public Class StartTests
 
         Assert.Equal("Версия игры: 0.9.15. Номер сборки: 1234.", main.MyGameVersion.Text)
         Assert.Contains(" #1", main.Text)
-        Assert.Equal({"Второй мод", "Первый мод"}, main.myListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+        Assert.Equal({"Второй мод", "Первый мод"}, Shown(main))
         Assert.Equal("0/2 модов включено.", main.MyModsEnabled.Text)
         Assert.True(Directory.Exists(ListsDir) AndAlso Directory.Exists(TempFolder))
         Assert.True(File.Exists("Исключения.xml"))
