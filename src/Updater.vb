@@ -18,6 +18,9 @@ Public Class Updater
             If Mod_.File = "" Then
                 Mod_.File = Path.Combine(ModsDir, Mod_.Name & ".wotmod")
             End If
+            ' A list names an empty address as "0" (readList's default), which UpdateMod knows as "".
+            If Mod_.UpdateCheck = "0" Then Mod_.UpdateCheck = ""
+            If Mod_.UpdateDownload = "0" Then Mod_.UpdateDownload = ""
             updateMods.Add(Mod_)
         Next
     End Sub

@@ -103,20 +103,32 @@ Public Class UpdateTests
     End Sub
 
     <Fact>
-    Sub A_listed_mod_that_is_not_installed_is_downloaded_into_MODS()
-        StartForm1()
+    Sub Missing_list_mods_are_downloaded_into_MODS_or_reported_without_addresses()
+        NewWorkDir()
         File.WriteAllText(srv.Serve("http://updates.example/version.txt"), VersionString)
         Dim url As String = ModOnServer("Из списка", Nothing, "1.0")
-        Dim listed As New Modification With {.Name = "Из списка", .UpdateCheck = url & "/version.txt", .UpdateDownload = url & "/mod.wotmod"}
-
-        ' As FormLists.Button10_Click does
-        Dim upd As New Updater
-        Answering(DialogResult.OK, Sub()
-                                       upd.DownloadModsFromList(New List(Of Modification) From {listed})
-                                       upd.ShowDialog()
-                                   End Sub, Finish(DialogResult.OK))
+        Directory.CreateDirectory(ListsDir)
+        File.WriteAllLines(Path.Combine(ListsDir, "Список.wotmodslist"),
+            {"[Main]", "Count=2", "[1]", "Name=Из списка", "Checked=True", "UpdateCheck=" & url & "/version.txt", "UpdateDownload=" & url & "/mod.wotmod",
+             "[2]", "Name=Без ссылок", "Checked=True", "UpdateCheck=", "UpdateDownload="})
+        Dim main As Form1 = StartForm1(fresh:=False)
+        Dim report As UpdateMod = Nothing
+        Dim seen As List(Of String) = Answering(DialogResult.OK, Sub() main.УправлениеToolStripMenuItem.PerformClick(),
+            Sub(f)
+                If TypeOf f Is FormLists Then
+                    f.BeginInvoke(Sub()
+                                      CType(f, FormLists).Button10.PerformClick()
+                                      f.Close()
+                                  End Sub)
+                Else
+                    If TypeOf f Is UpdateMod Then report = CType(f, UpdateMod)
+                    Finish(DialogResult.Yes)(f)
+                End If
+            End Sub)
 
         Assert.Equal("Из списка", LoadMod(Path.Combine(ModsDir, "Из списка.wotmod")).Name)
+        Assert.Contains(report.ListBox1.Items.Cast(Of String)(), Function(s) s.EndsWith("Мод: Без ссылок - не найдена ссылка для обновления."))
+        Assert.Equal("WoT Mod Manager: Выбранные моды из списка включены", seen.Last())
     End Sub
 
     <Fact>
