@@ -365,7 +365,8 @@ Public Class FormLists
         SaveDialog.Filter = "Список WoT Mod файлов (*.wotmodslist)|*.wotmodslist"
         SaveDialog.InitialDirectory = ListsDir
         If ComboBox2.SelectedIndex = 0 Then
-            SaveDialog.FileName = "Новый список " & Now.ToShortDateString
+            ' The date's dots would pass for an extension, so the dialog would add none.
+            SaveDialog.FileName = "Новый список " & Now.ToShortDateString & ".wotmodslist"
         Else
             SaveDialog.FileName = ComboBox2.Text
         End If

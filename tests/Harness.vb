@@ -124,7 +124,7 @@ Module Harness
     End Function
 End Module
 
-''' <summary>Answers a file or folder dialog of Mono's with path.</summary>
+''' <summary>Answers a file or folder dialog of Mono's with path (Nothing keeps the offered name).</summary>
 Module DialogAnswers
     Sub AnswerPath(ByVal dialog As Form, ByVal path As String)
         Dim tree As Control = AllControls(dialog).FirstOrDefault(Function(c) c.GetType().Name = "FolderBrowserTreeView")
@@ -133,7 +133,7 @@ Module DialogAnswers
             Dim owner As Object = dialog.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).First(Function(fi) GetType(CommonDialog).IsAssignableFrom(fi.FieldType)).GetValue(dialog)
             CType(owner, FolderBrowserDialog).SelectedPath = path
         Else
-            AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
+            If path IsNot Nothing Then AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
             AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
         End If
     End Sub

@@ -7,7 +7,8 @@ Public Class ListsTests
         MakeMod("Звук", group:=3)
         saveIni2("Звук", "Enabled", "True")
         Dim main As Form1 = StartForm1(fresh:=False)
-        Dim list As String = Path.Combine(ListsDir, "Мой.wotmodslist")
+        ' The save dialog's offered name is kept; in the Russian locale it carries today's date.
+        Dim list As String = Path.Combine(ListsDir, "Новый список " & Date.Today.ToString("dd.MM.yyyy") & ".wotmodslist")
         Dim text As String = ""
         Dim seen As List(Of String) = Answering(DialogResult.OK, Sub() main.УправлениеToolStripMenuItem.PerformClick(),
             Driving(Sub(f)
@@ -26,7 +27,7 @@ Public Class ListsTests
                         l.Button4.PerformClick()
                         l.Button2.PerformClick()
                         l.Button10.PerformClick()
-                    End Sub, {list}))
+                    End Sub, {Nothing}))
 
         Assert.Equal({"Список успешно сохранён", "Выбранные моды из списка включены"}, seen.Where(Function(s) s.StartsWith("WoT Mod Manager: ")).Select(Function(s) s.Substring(17)).ToArray())
         Assert.Equal("Список: Новый список" & Environment.NewLine & "1) Прицел [Прицелы]" & Environment.NewLine & "2) Панель [Панели]" & Environment.NewLine, text)
@@ -43,7 +44,7 @@ Public Class ListsTests
                         shown = l.ComboBox1.Text
                         l.Button14.PerformClick()
                     End Sub, buttons:={"Yes"}))
-        Assert.Equal("Мой", shown)
+        Assert.Equal(Path.GetFileNameWithoutExtension(list), shown)
         Assert.False(File.Exists(list))
     End Sub
 
