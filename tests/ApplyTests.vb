@@ -37,6 +37,7 @@ Public Class ApplyTests
 
         Assert.Equal(2, seen.Count)
         Dim backup As String = seen(0).Split({Environment.NewLine}, StringSplitOptions.None).Last()
+        Assert.Matches("0\.9\.15 backup \d\d\.\d\d\.\d{4} \d\d\.\d\d\.\d\d$", backup)
         Assert.Equal("чужое", File.ReadAllText(Path.Combine(backup, "old.txt")))
         Assert.Equal("WoT Mod Manager: Моды успешно применены.", seen(1))
         Assert.Equal("Звуки:gui/a.txt", File.ReadAllText(Path.Combine(VerDir, "gui", "a.txt")))
@@ -122,6 +123,11 @@ Public Class ApplyTests
         Dim game As String = Path.Combine(WorkDir, "WorldOfTanks")
         File.Copy("/bin/sleep", game)
         Dim running As Process = Process.Start(game, "60")
+        ' Until the child has started the file, it still goes by the test runner's name.
+        For i As Integer = 1 To 100
+            If Process.GetProcessesByName("WorldOfTanks").Length > 0 Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
         Try
             Dim seen = Answering(DialogResult.OK, Sub() main.Button3.PerformClick())
             Assert.Equal({"Ошибка: Запущен процесс WorldOfTanks.exe, применение модов не возможно."}, seen)
