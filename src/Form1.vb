@@ -65,7 +65,8 @@ Public Class Form1
         Me.Icon = My.Resources.favicon
 
         GameDir = readIni("WoTMM", "GameDir")
-        If readIni("WoTMM", "ModsDir") <> "0" Then ModsDir = readIni("WoTMM", "ModsDir")
+        Dim savedModsDir As String = readIni("WoTMM", "ModsDir")
+        If savedModsDir <> "0" Then ModsDir = savedModsDir
 
         '==========================================================================================================================
         'Проверка наличия пути к игре..если нет или не правильно, то повтор до тех пор пока мы не укажем верный путь   
