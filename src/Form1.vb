@@ -268,7 +268,7 @@ Public Class Form1
     Private Sub UnapplyAllModsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnapplyAllModsToolStripMenuItem.Click
         Dim resDir As String = Path.Combine(GameDir, "res_mods")
         Dim verDir As String = Path.Combine(resDir, GameVersion)
-        Directory.Delete(verDir, True)
+        If Directory.Exists(verDir) Then Directory.Delete(verDir, True)
         Directory.CreateDirectory(verDir)
     End Sub
 

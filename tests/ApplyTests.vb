@@ -175,11 +175,13 @@ Public Class ApplyTests
 
     <Fact>
     Sub Unapply_all_mods_empties_res_mods_version()
-        NewWorkDir()
+        Dim main As Form1 = StartForm1()
+        ' Before any apply there is no res_mods\0.9.15 yet: the folder is made.
+        main.UnapplyAllModsToolStripMenuItem.PerformClick()
+        Assert.True(Directory.Exists(VerDir))
         Directory.CreateDirectory(Path.Combine(VerDir, "gui"))
         File.WriteAllText(Path.Combine(VerDir, "gui", "a.txt"), "мод")
         File.WriteAllText(Path.Combine(VerDir, "WoTMM.txt"), "")
-        Dim main As Form1 = StartForm1(fresh:=False)
 
         main.UnapplyAllModsToolStripMenuItem.PerformClick()
 
