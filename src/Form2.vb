@@ -1,5 +1,6 @@
 Imports Ionic.Zip
 Imports System.IO
+Imports System.Security
 
 Public Class Form2
     Dim tMod As Modification
@@ -54,8 +55,8 @@ Public Class Form2
                 Next
                 zip.Dispose()
             End Using
-            ' This is set whether or not the archive held such a folder.
-            Mod_ResModsPath.Text = Path.Combine(toDir, "resources")
+            ' Without such a folder in the archive the path stays empty, so the save asks for one.
+            Mod_ResModsPath.Text = If(Directory.Exists(Path.Combine(toDir, "resources")), Path.Combine(toDir, "resources"), "")
             If File.Exists(Path.Combine(toDir, "image.jpg")) Then
                 Mod_ImagePath.Text = Path.Combine(toDir, "image.jpg")
             End If
@@ -129,17 +130,17 @@ Public Class Form2
             SFD.FileName = FileName
             If (SFD.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 Dim xmlContent As String = My.Resources.empty_mod_modxml
-                xmlContent = xmlContent.Replace("###1###", Mod_GameVersion.Text)
+                xmlContent = xmlContent.Replace("###1###", SecurityElement.Escape(Mod_GameVersion.Text))
                 xmlContent = xmlContent.Replace("###2###", VersionString)
-                xmlContent = xmlContent.Replace("###3###", Mod_Name.Text)
-                xmlContent = xmlContent.Replace("###4###", Mod_Version.Text)
-                xmlContent = xmlContent.Replace("###5###", Mod_DateCreated.Text)
-                xmlContent = xmlContent.Replace("###6###", Mod_DateUpdated.Text)
-                xmlContent = xmlContent.Replace("###7###", Mod_Description.Text)
-                xmlContent = xmlContent.Replace("###8###", Mod_Author.Text)
-                xmlContent = xmlContent.Replace("###9###", Mod_WebLink.Text)
-                xmlContent = xmlContent.Replace("###10###", Mod_UpdateCheck.Text)
-                xmlContent = xmlContent.Replace("###11###", Mod_UpdateDownload.Text)
+                xmlContent = xmlContent.Replace("###3###", SecurityElement.Escape(Mod_Name.Text))
+                xmlContent = xmlContent.Replace("###4###", SecurityElement.Escape(Mod_Version.Text))
+                xmlContent = xmlContent.Replace("###5###", SecurityElement.Escape(Mod_DateCreated.Text))
+                xmlContent = xmlContent.Replace("###6###", SecurityElement.Escape(Mod_DateUpdated.Text))
+                xmlContent = xmlContent.Replace("###7###", SecurityElement.Escape(Mod_Description.Text))
+                xmlContent = xmlContent.Replace("###8###", SecurityElement.Escape(Mod_Author.Text))
+                xmlContent = xmlContent.Replace("###9###", SecurityElement.Escape(Mod_WebLink.Text))
+                xmlContent = xmlContent.Replace("###10###", SecurityElement.Escape(Mod_UpdateCheck.Text))
+                xmlContent = xmlContent.Replace("###11###", SecurityElement.Escape(Mod_UpdateDownload.Text))
                 ' The group and subgroup go in as indexes. When Mod_SecondGroup2 has no selection,
                 ' ###13### becomes "-1".
                 xmlContent = xmlContent.Replace("###12###", CStr(Mod_Group.SelectedIndex))

@@ -27,7 +27,8 @@ Public Class EditorTests
                         Dim ed As Form2 = CType(f, Form2)
                         ed.Mod_Name.Text = "Новый"
                         ed.Mod_Version.Text = "2.1"
-                        ed.Mod_Author.Text = "Я"
+                        ed.Mod_Author.Text = "Я & <Ко> ""Т"""
+                        ed.Mod_WebLink.Text = "mods.example/?a=1&b=2"
                         ed.Mod_Group.SelectedIndex = 3
                         For Each b As Button In {ed.Button3, ed.Button6, ed.Button7, ed.Button8, ed.Button4, ed.Button5}
                             b.PerformClick()
@@ -36,7 +37,7 @@ Public Class EditorTests
 
         Assert.Contains("WoT Mod Manager: Мод успешно сохранён", seen)
         Dim m As Modification = modsHelper.Моды.LoadMod(saved)
-        Assert.Equal({"Новый", "2.1", "Я", "3", "0.9.15", "FF0000FF"}, {m.Name, m.Version, m.Author, CStr(m.Group), m.GameVersion, Hex(m.Icon.GetPixel(0, 0).ToArgb())})
+        Assert.Equal({"Новый", "2.1", "Я & <Ко> ""Т""", "mods.example/?a=1&b=2", "3", "0.9.15", "FF0000FF"}, {m.Name, m.Version, m.Author, m.WebLink, CStr(m.Group), m.GameVersion, Hex(m.Icon.GetPixel(0, 0).ToArgb())})
         Assert.Equal("Новый", main.myListView.Items(0).Text)
 
         ' The package the editor wrote is opened again (Button1), changed and saved over itself.
@@ -49,7 +50,7 @@ Public Class EditorTests
                     End Sub, {saved, saved}, {"OK"}))
 
         m = modsHelper.Моды.LoadMod(saved)
-        Assert.Equal({"Новый", "3.0", "Я", "3", "FF0000FF"}, {m.Name, m.Version, m.Author, CStr(m.Group), Hex(m.Icon.GetPixel(0, 0).ToArgb())})
+        Assert.Equal({"Новый", "3.0", "Я & <Ко> ""Т""", "3", "FF0000FF"}, {m.Name, m.Version, m.Author, CStr(m.Group), Hex(m.Icon.GetPixel(0, 0).ToArgb())})
         Dim zip As Dictionary(Of String, String) = Entries(saved)
         Assert.Equal("A", zip("resources/gui/a.xml"))
         Assert.Equal({"картинка.jpg", "справка.txt", "история.txt"}, {zip("image.jpg"), zip("help.txt"), zip("history.txt")})
@@ -58,6 +59,8 @@ Public Class EditorTests
     <Fact>
     Sub Editor_refuses_an_empty_name_version_or_resources_path()
         Dim main As Form1 = StartForm1()
+        ' A package without a resources folder, opened in the editor, has no resources path either.
+        Dim bare As String = MakeMod("Без ресурсов", path:=Path.Combine(WorkDir, "Без ресурсов.wotmod"))
         Dim seen As List(Of String) = Answering(DialogResult.OK, Sub() main.ОткрытьРедакторМодовToolStripMenuItem.PerformClick(),
             Driving(Sub(f)
                         Dim ed As Form2 = CType(f, Form2)
@@ -67,9 +70,11 @@ Public Class EditorTests
                         ed.Button5.PerformClick()
                         ed.Mod_Version.Text = "1.0"
                         ed.Button5.PerformClick()
-                    End Sub))
+                        ed.Button1.PerformClick()
+                        ed.Button5.PerformClick()
+                    End Sub, {bare, Path.Combine(ModsDir, "Без ресурсов.wotmod")}))
 
-        Assert.Equal({"Ошибка: Укажите название мода", "Ошибка: Укажите версию мода", "Ошибка: Выберите папку с ресурсами для мода"}, seen.Skip(1).ToArray())
+        Assert.Equal({"Ошибка: Укажите название мода", "Ошибка: Укажите версию мода", "Ошибка: Выберите папку с ресурсами для мода", "Ошибка: Выберите папку с ресурсами для мода"}, seen.Where(Function(s) s.StartsWith("Ошибка")).ToArray())
         Assert.Empty(Directory.GetFiles(ModsDir))
     End Sub
 End Class

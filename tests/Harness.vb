@@ -39,7 +39,7 @@ Module Harness
 
     ''' <summary>
     ''' Makes a .wotmod in MODS (or at path) from the program's mod.xml template, with a 48x48
-    ''' icon and the given files under resources/.
+    ''' icon, the long dates that the editor writes and the given files under resources/.
     ''' </summary>
     Function MakeMod(ByVal name As String, Optional ByVal version As String = "1.0", Optional ByVal group As Integer = 0,
                      Optional ByVal files As String() = Nothing, Optional ByVal path As String = Nothing,
@@ -47,7 +47,7 @@ Module Harness
                      Optional ByVal extras As String() = Nothing) As String
         If path Is Nothing Then path = IO.Path.Combine(ModsDir, name & ".wotmod")
         Dim xml As String = WoT_Mod_Manager.My.Resources.empty_mod_modxml
-        Dim values As String() = {"0.9.15", "1.0", name, version, "01.01.2026", "02.01.2026", "Описание " & name, "Автор", "mods.example/" & name, updateCheck, updateDownload, CStr(group), "-1"}
+        Dim values As String() = {"0.9.15", "1.0", name, version, "1 января 2026 г.", "2 января 2026 г.", "Описание " & name, "Автор", "mods.example/" & name, updateCheck, updateDownload, CStr(group), "-1"}
         For i As Integer = values.Length To 1 Step -1
             xml = xml.Replace("###" & i & "###", values(i - 1))
         Next

@@ -90,7 +90,7 @@ Public Class ModListTests
         Application.DoEvents()
         Assert.True(main.MyGroupBox.Visible)
         Assert.Equal("Мод (2.5)", main.MyModName.Text)
-        For Each part As String In {"Автор", "2.5", "01.01.2026", "02.01.2026", "Описание Мод"}
+        For Each part As String In {"Автор", "2.5", "1 января 2026 г.", "2 января 2026 г.", "Описание Мод"}
             Assert.Contains(part, main.lbl_modInfo.Text)
         Next
         Assert.Equal(New Size(20, 10), main.picMod.Image.Size)
