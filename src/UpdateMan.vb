@@ -20,6 +20,10 @@ Public Class UpdateMan
         Message("Проверка на наличие новой версии на сервере...")
     End Sub
     Private Sub wc_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles wc.DownloadFileCompleted
+        If e.Error IsNot Nothing Then
+            Message("Ошибка загрузки: " & e.Error.Message)
+            Exit Sub
+        End If
         Dim serverVersion As String = IO.File.ReadAllText(VersionPath)
         IO.File.Delete(VersionPath)
         If Переменные.VersionString <> serverVersion Then
@@ -38,6 +42,10 @@ Public Class UpdateMan
     End Sub
 
     Private Sub wc2_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles wc2.DownloadFileCompleted
+        If e.Error IsNot Nothing Then
+            Message("Ошибка загрузки: " & e.Error.Message)
+            Exit Sub
+        End If
         Message("Загрузка новой версии завершена.")
 
         Dim zipToUnpack As String = System.IO.Path.Combine(Переменные.TempFolder, "last.zip")

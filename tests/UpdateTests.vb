@@ -51,6 +51,8 @@ Public Class UpdateTests
 
     Sub New(ByVal server As UpdateServer)
         srv = server
+        ' Each test reads only its own requests.
+        SyncLock srv.Requests : srv.Requests.Clear() : End SyncLock
     End Sub
 
     ''' <summary>A mod in MODS whose server answers UpdateCheck with newVersion and UpdateDownload with a package of it.</summary>
@@ -76,7 +78,7 @@ Public Class UpdateTests
                            Sub()
                                If f.IsDisposed Then
                                    timer.Stop()
-                               ElseIf f.Text = "Обновление завершено" OrElse AllControls(f).OfType(Of ListBox)().First().Items.Cast(Of String)().Any(Function(s) s.EndsWith("Вы отказались от загрузки новой версии.")) OrElse clock.Elapsed.TotalSeconds > 20 Then
+                               ElseIf f.Text = "Обновление завершено" OrElse AllControls(f).OfType(Of ListBox)().First().Items.Cast(Of String)().Any(Function(s) s.EndsWith("Вы отказались от загрузки новой версии.") OrElse s.Contains(": Ошибка загрузки: ")) OrElse clock.Elapsed.TotalSeconds > 20 Then
                                    timer.Stop()
                                    f.Close()
                                End If
@@ -160,6 +162,27 @@ Public Class UpdateTests
         SyncLock srv.Requests
             Assert.DoesNotContain(srv.Requests, Function(r) r.Contains("last.zip"))
         End SyncLock
+    End Sub
+
+    <Fact>
+    Sub A_failed_download_of_the_version_or_of_the_program_is_reported_and_nothing_is_unpacked()
+        Dim main As Form1 = StartForm1()
+        File.Delete(srv.Serve("http://updates.example/version.txt"))
+        File.Delete(srv.Serve("http://updates.example/last.zip"))
+        Dim log As New List(Of String)
+        Dim keepLog As Action(Of Form) = Sub(f)
+                                             If TypeOf f Is UpdateMan Then AddHandler f.FormClosing, Sub() log.AddRange(CType(f, UpdateMan).ListBox1.Items.Cast(Of String)())
+                                             Finish(DialogResult.Yes)(f)
+                                         End Sub
+
+        Answering(DialogResult.Yes, Sub() main.ПроверитьОбновленияToolStripMenuItem.PerformClick(), keepLog)
+        File.WriteAllText(srv.Serve("http://updates.example/version.txt"), "9.9.9.9")
+        Answering(DialogResult.Yes, Sub() main.ПроверитьОбновленияToolStripMenuItem.PerformClick(), keepLog)
+
+        Assert.Equal(2, log.Where(Function(s) s.Contains(": Ошибка загрузки: ")).Count())
+        Assert.Contains(log, Function(s) s.EndsWith("Начало загрузки обновления..."))
+        Assert.False(Directory.Exists(Path.Combine(TempFolder, "UPDATE")))
+        Assert.False(File.Exists(Path.Combine(Application.StartupPath, "restarter.exe")))
     End Sub
 
     ''' <summary>
