@@ -8,6 +8,7 @@ Public Class Form1
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop, True)
 
         Dim extension As String
+        Dim installed As Integer
 
         For Each droppedFile In files
 
@@ -16,17 +17,17 @@ Public Class Form1
             If extension = ".wotmod" Then
 
                 IO.File.Copy(droppedFile, IO.Path.Combine(ModsDir, Path.GetFileName(droppedFile)), True)
-
+                installed += 1
 
             ElseIf extension = ".wotmodslist" Then
 
                 IO.File.Copy(droppedFile, IO.Path.Combine(ListsDir, Path.GetFileName(droppedFile)), True)
-
+                installed += 1
             End If
 
         Next
 
-        MessageBox.Show("Количество установленных файлов: " & files.Count, "WoT Mod Manager", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("Количество установленных файлов: " & installed, "WoT Mod Manager", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         UpdateList()
 
@@ -37,7 +38,7 @@ Public Class Form1
 
 
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop, True)
-
+        If files Is Nothing Then Exit Sub
 
         Dim extension As String
 

@@ -171,5 +171,10 @@ Public Class ModListTests
         Assert.True(File.Exists(Path.Combine(ModsDir, "Брошенный.wotmod")))
         Assert.True(File.Exists(Path.Combine(ListsDir, "Мой.wotmodslist")))
         Assert.Equal({"Брошенный"}, Shown(main))
+
+        ' Text dragged over the window is not taken.
+        Dim text As New DragEventArgs(New DataObject(DataFormats.Text, "текст"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+        Raise(main, "Form1_DragEnter", text)
+        Assert.Equal(DragDropEffects.None, text.Effect)
     End Sub
 End Class
