@@ -352,7 +352,10 @@ Public Class Form1
 
     Private Sub ChangeWoTPathMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeWoTPathMenuItem.Click
         SelectGameDir()
-
+        If File.Exists(Path.Combine(GameDir, "version.xml")) Then
+            GameVersion = getGameVersion(0).Replace("v.", "")
+            MyGameVersion.Text = "Версия игры: " & GameVersion & ". Номер сборки: " & getGameVersion(1) & "."
+        End If
 
     End Sub
 
@@ -525,14 +528,16 @@ Public Class Form1
 
         Dim NewImage As New Bitmap(b.Width, b.Height, PixelFormat.Format32bppRgb)
 
-        Graphics.FromImage(NewImage).DrawImage(b, 0, 0)
+        Using g As Graphics = Graphics.FromImage(NewImage)
+            g.DrawImage(b, 0, 0)
+        End Using
 
         For i As Integer = 0 To 47
 
             For j As Integer = 0 To 47
 
                 Dim bwColor As Color = b.GetPixel(i, j)
-                Dim C As Integer = (Convert.ToInt32(bwColor.R) + Convert.ToInt32(bwColor.G)) \ 2
+                Dim C As Integer = (Convert.ToInt32(bwColor.R) + Convert.ToInt32(bwColor.G) + Convert.ToInt32(bwColor.B)) \ 3
                 NewImage.SetPixel(i, j, Color.FromArgb(bwColor.A, C, C, C))
 
             Next
@@ -540,7 +545,9 @@ Public Class Form1
         Next
 
         Dim disabledImage As Image = My.Resources.disabled
-        Graphics.FromImage(NewImage).DrawImage(disabledImage, New Rectangle(0, 0, 48, 48))
+        Using g As Graphics = Graphics.FromImage(NewImage)
+            g.DrawImage(disabledImage, New Rectangle(0, 0, 48, 48))
+        End Using
 
         Return NewImage
 
@@ -604,7 +611,7 @@ Public Class Form1
                 Dim ms As New System.IO.MemoryStream()
                 e.Extract(ms)
                 ms.Seek(0, IO.SeekOrigin.Begin)
-                picMod.Image = Image.FromStream(ms)
+                picMod.Image = New Bitmap(Image.FromStream(ms))
                 ms.Close()
 
 
@@ -612,6 +619,7 @@ Public Class Form1
 
             Else
 
+                picMod.Image = Nothing
                 lbl_modInfo.Height = btnModHistory.Location.Y - 36
 
             End If
@@ -769,7 +777,7 @@ Public Class Form1
 
                 For Each AudioGame As String In audiosGames
 
-                    If Not audiosFarts.Contains(AudioGame) Then CreateHardLink(Path.Combine(audioDir, Path.GetFileName(AudioGame)), AudioGame, Nothing)
+                    If Not audiosFarts.Contains(Path.Combine(audioDir, Path.GetFileName(AudioGame))) Then CreateHardLink(Path.Combine(audioDir, Path.GetFileName(AudioGame)), AudioGame, Nothing)
 
                 Next
             End If
