@@ -151,7 +151,7 @@ Public Class FormLists
 
         updateOpenSpisok()
 
-        Button1.Enabled = ComboBox1.Items.Count > 0
+        Button14.Enabled = ComboBox1.Items.Count > 0
     End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
