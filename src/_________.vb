@@ -118,12 +118,13 @@ Module Остальное
         ' fileName is.
         If File.Exists("Исключения.xml") Then
             ' Создаем поток для чтения
-            Dim sr As New StreamReader(fileName)
-            Dim serializer As System.Xml.Serialization.XmlSerializer = New System.Xml.Serialization.XmlSerializer(map.GetType())
-            map = CType(serializer.Deserialize(sr), List(Of ignor))
+            Using sr As New StreamReader(fileName)
+                Dim serializer As System.Xml.Serialization.XmlSerializer = New System.Xml.Serialization.XmlSerializer(map.GetType())
+                map = CType(serializer.Deserialize(sr), List(Of ignor))
 
-            ' Закрываем поток
-            sr.Close()
+                ' Закрываем поток
+                sr.Close()
+            End Using
         End If
 
 

@@ -15,9 +15,10 @@ Namespace modsHelper
             ' Any failure here returns Nothing, including a file that is not a zip archive. A
             ' missing icon.png or mod.xml gives a Nothing stream, and the Bitmap or the XML reader
             ' built on it then throws.
+            Dim ZipFile As ZipFile = Nothing
             Try
                 ' Создаем обьект архива
-                Dim ZipFile As ZipFile = Ionic.Zip.ZipFile.Read(mod_name)
+                ZipFile = Ionic.Zip.ZipFile.Read(mod_name)
 
                 'на вход поступают слово с абсолютным путем
 
@@ -81,6 +82,7 @@ Namespace modsHelper
                 ' Методу LoadMod передан архив, не являющийся модом
                 ' В данной архитектуре не предусмотрена возможность сообщить об ошибке,
                 ' поэтому возвращаем пустой указатель
+                If ZipFile IsNot Nothing Then ZipFile.Dispose()
                 Return Nothing
             End Try
         End Function
