@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Xml
 Imports System.Runtime.InteropServices
 Imports WoT_Mod_Manager.modsHelper
-Imports util
 
 
 
