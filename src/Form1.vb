@@ -180,19 +180,19 @@ Public Class Form1
 
     Private Sub btnModHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModHistory.Click
 
-        Dim tmp As New FormRead
-        tmp.index = 1
-        tmp.tMod = getSelectedMod()
-        tmp.ShowDialog()
+        Dim Reader As New FormRead
+        Reader.index = 1
+        Reader.tMod = getSelectedMod()
+        Reader.ShowDialog()
 
     End Sub
 
     Private Sub btnModHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModHelp.Click
 
-        Dim Husband As New FormRead
-        Husband.index = 2
-        Husband.tMod = getSelectedMod()
-        Husband.ShowDialog()
+        Dim Reader As New FormRead
+        Reader.index = 2
+        Reader.tMod = getSelectedMod()
+        Reader.ShowDialog()
 
     End Sub
 
@@ -412,7 +412,7 @@ Public Class Form1
 
     Sub UpdateList()
 
-        Dim Словарь As String = ""
+        Dim damagedMods As String = ""
         ImageList1.Images.Clear()
         myListView.Items.Clear()
         Mods.Clear()
@@ -421,7 +421,7 @@ Public Class Form1
             Dim rMod = modsHelper.Моды.LoadMod(mod_path)
 
             If rMod Is Nothing Then
-                Словарь &= Environment.NewLine & System.IO.Path.GetFileName(mod_path)
+                damagedMods &= Environment.NewLine & System.IO.Path.GetFileName(mod_path)
                 System.IO.File.Delete(mod_path)
                 Continue For
             End If
@@ -462,7 +462,7 @@ Public Class Form1
 
         UpdateCountEnabled()
 
-        If Словарь <> "" Then MessageBox.Show("Следующие моды были удалены из за повреждений:" & Словарь & Environment.NewLine & Environment.NewLine & "Попробуйте заново скачать данные модификации. Если ошибка повторится, сообщите пожалуйста о ней на форуме.", "Ошибка чтения файлов модов!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        If damagedMods <> "" Then MessageBox.Show("Следующие моды были удалены из за повреждений:" & damagedMods & Environment.NewLine & Environment.NewLine & "Попробуйте заново скачать данные модификации. Если ошибка повторится, сообщите пожалуйста о ней на форуме.", "Ошибка чтения файлов модов!", MessageBoxButtons.OK, MessageBoxIcon.Error)
         MyGroupBox.Visible = False
         MyModName.Text = "Выберите мод"
     End Sub
@@ -772,12 +772,12 @@ Public Class Form1
             Dim audioDir As String = Path.Combine(resources, "audio")
 
             If (Directory.Exists(audioDir)) Then
-                Dim audiosFarts() As String = Directory.GetFiles(audioDir)
+                Dim audiosMods() As String = Directory.GetFiles(audioDir)
                 Dim audiosGames() As String = Directory.GetFiles(Path.Combine(Path.Combine(GameDir, "res"), "audio"))
 
                 For Each AudioGame As String In audiosGames
 
-                    If Not audiosFarts.Contains(Path.Combine(audioDir, Path.GetFileName(AudioGame))) Then CreateHardLink(Path.Combine(audioDir, Path.GetFileName(AudioGame)), AudioGame, Nothing)
+                    If Not audiosMods.Contains(Path.Combine(audioDir, Path.GetFileName(AudioGame))) Then CreateHardLink(Path.Combine(audioDir, Path.GetFileName(AudioGame)), AudioGame, Nothing)
 
                 Next
             End If
