@@ -53,7 +53,7 @@ Partial Class Form1
         Me.UnapplyAllModsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.DownloadModsUpdatesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.WToolStripMenuItem = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
         Me.ОткрытьРедакторМодовToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenModFolderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -65,7 +65,7 @@ Partial Class Form1
         Me.VertikalListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HorizontalListToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TilesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DToolStripMenuItem = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.ShowVersionsInMainViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.ОбновитьСписокМодовToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -238,7 +238,7 @@ Partial Class Form1
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ApplyModsToolStripMenuItem, Me.ApplyModsAndGameToolStripMenuItem, Me.UnapplyAllModsToolStripMenuItem, Me.ToolStripSeparator2, Me.DownloadModsUpdatesToolStripMenuItem, Me.WToolStripMenuItem, Me.ОткрытьРедакторМодовToolStripMenuItem, Me.OpenModFolderToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitToolStripMenuItem})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ApplyModsToolStripMenuItem, Me.ApplyModsAndGameToolStripMenuItem, Me.UnapplyAllModsToolStripMenuItem, Me.ToolStripSeparator2, Me.DownloadModsUpdatesToolStripMenuItem, Me.ToolStripSeparator6, Me.ОткрытьРедакторМодовToolStripMenuItem, Me.OpenModFolderToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
         resources.ApplyResources(Me.FileToolStripMenuItem, "FileToolStripMenuItem")
         '
@@ -271,10 +271,10 @@ Partial Class Form1
         Me.DownloadModsUpdatesToolStripMenuItem.Name = "DownloadModsUpdatesToolStripMenuItem"
         resources.ApplyResources(Me.DownloadModsUpdatesToolStripMenuItem, "DownloadModsUpdatesToolStripMenuItem")
         '
-        'WToolStripMenuItem
+        'ToolStripSeparator6
         '
-        Me.WToolStripMenuItem.Name = "WToolStripMenuItem"
-        resources.ApplyResources(Me.WToolStripMenuItem, "WToolStripMenuItem")
+        Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
+        resources.ApplyResources(Me.ToolStripSeparator6, "ToolStripSeparator6")
         '
         'ОткрытьРедакторМодовToolStripMenuItem
         '
@@ -318,7 +318,7 @@ Partial Class Form1
         '
         'ViewToolStripMenuItem
         '
-        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.VertikalListToolStripMenuItem, Me.HorizontalListToolStripMenuItem, Me.TilesToolStripMenuItem, Me.DToolStripMenuItem, Me.ShowVersionsInMainViewToolStripMenuItem, Me.ToolStripSeparator4, Me.ОбновитьСписокМодовToolStripMenuItem})
+        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.VertikalListToolStripMenuItem, Me.HorizontalListToolStripMenuItem, Me.TilesToolStripMenuItem, Me.ToolStripSeparator7, Me.ShowVersionsInMainViewToolStripMenuItem, Me.ToolStripSeparator4, Me.ОбновитьСписокМодовToolStripMenuItem})
         Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
         resources.ApplyResources(Me.ViewToolStripMenuItem, "ViewToolStripMenuItem")
         '
@@ -339,10 +339,10 @@ Partial Class Form1
         Me.TilesToolStripMenuItem.Name = "TilesToolStripMenuItem"
         resources.ApplyResources(Me.TilesToolStripMenuItem, "TilesToolStripMenuItem")
         '
-        'DToolStripMenuItem
+        'ToolStripSeparator7
         '
-        Me.DToolStripMenuItem.Name = "DToolStripMenuItem"
-        resources.ApplyResources(Me.DToolStripMenuItem, "DToolStripMenuItem")
+        Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
+        resources.ApplyResources(Me.ToolStripSeparator7, "ToolStripSeparator7")
         '
         'ShowVersionsInMainViewToolStripMenuItem
         '
@@ -511,7 +511,7 @@ Partial Class Form1
     Friend WithEvents UnapplyAllModsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents DownloadModsUpdatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents WToolStripMenuItem As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents OpenModFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -519,7 +519,7 @@ Partial Class Form1
     Friend WithEvents VertikalListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HorizontalListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TilesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DToolStripMenuItem As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ShowVersionsInMainViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MyGroupBox As System.Windows.Forms.GroupBox
     Friend WithEvents MyButtonEnabled As System.Windows.Forms.Button
