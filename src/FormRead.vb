@@ -3,7 +3,7 @@ Public Class FormRead
     Public index As Integer
     Dim fileName As String
 
-    Private Sub FormTXT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormRead_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.favicon
         Select Case index
             Case 1
@@ -25,19 +25,17 @@ Public Class FormRead
     End Sub
 
     Sub openFromZip()
-        Dim zipToUnpack As String = tMod.File
-
         Dim options As New Ionic.Zip.ReadOptions
         options.Encoding = System.Text.Encoding.GetEncoding("cp866")
 
-        Using zip2 = Ionic.Zip.ZipFile.Read(zipToUnpack, options)
-            Dim e As Ionic.Zip.ZipEntry = zip2(fileName)
+        Using zip = Ionic.Zip.ZipFile.Read(tMod.File, options)
+            Dim e As Ionic.Zip.ZipEntry = zip(fileName)
             Dim ms As New System.IO.MemoryStream()
             e.Extract(ms)
             ms.Seek(0, System.IO.SeekOrigin.Begin)
             Dim reader = New System.IO.StreamReader(ms, System.Text.Encoding.Default)
             Me.TextBox1.Text = reader.ReadToEnd
-            zip2.Dispose()
+            zip.Dispose()
         End Using
     End Sub
 End Class

@@ -48,18 +48,17 @@ Public Class UpdateMan
         End If
         Message("Загрузка новой версии завершена.")
 
-        Dim zipToUnpack As String = System.IO.Path.Combine(Переменные.TempFolder, "last.zip")
         Dim options As New Ionic.Zip.ReadOptions
         options.Encoding = System.Text.Encoding.GetEncoding("cp866")
 
-        Using zip1 = Ionic.Zip.ZipFile.Read(zipToUnpack, options)
+        Using zip1 = Ionic.Zip.ZipFile.Read(LastPath, options)
             Dim e1 As Ionic.Zip.ZipEntry
             For Each e1 In zip1
                 e1.Extract(System.IO.Path.Combine(Переменные.TempFolder, "UPDATE"), Ionic.Zip.ExtractExistingFileAction.OverwriteSilently)
             Next
             zip1.Dispose()
         End Using
-        IO.File.Delete(System.IO.Path.Combine(Переменные.TempFolder, "last.zip"))
+        IO.File.Delete(LastPath)
         IO.File.WriteAllBytes(IO.Path.Combine(Application.StartupPath, "restarter.exe"), My.Resources.restarter)
         Process.Start(IO.Path.Combine(Application.StartupPath, "restarter.exe"))
         End

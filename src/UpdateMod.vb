@@ -47,7 +47,7 @@ Public Class UpdateMod
         wc2 = Nothing
     End Sub
 
-    Private Sub UpdateMan_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub UpdateMod_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.favicon
         Message("Начало процесса обновления модов...")
         Me.nextMod()
