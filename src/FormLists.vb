@@ -130,14 +130,14 @@ Public Class FormLists
         Dim ModCount As Integer = readList("Main", "Count", Path.Combine(ListsDir, ComboBox1.SelectedItem & ".wotmodslist"))
         WotModsList.Clear()
         For i = 1 To ModCount
-            Dim ModDirectory As String = readList(i, "Name", Path.Combine(ListsDir, ComboBox1.SelectedItem & ".wotmodslist"))
+            Dim ModName As String = readList(i, "Name", Path.Combine(ListsDir, ComboBox1.SelectedItem & ".wotmodslist"))
             ' Mods found by name are the instances from Mods. Unknown names get a placeholder
             ' built from the file, with the download icon, so Button10 can later treat them as
             ' missing.
-            Dim CurrMod As Modification = getModFromName(ModDirectory)
+            Dim CurrMod As Modification = getModFromName(ModName)
             If CurrMod Is Nothing Then
                 CurrMod = New Modification
-                CurrMod.Name = ModDirectory
+                CurrMod.Name = ModName
                 CurrMod.Group = readList(i, "Group", Path.Combine(ListsDir, ComboBox1.SelectedItem & ".wotmodslist"))
                 CurrMod.UpdateDownload = readList(i, "UpdateDownload", Path.Combine(ListsDir, ComboBox1.SelectedItem & ".wotmodslist"))
                 CurrMod.UpdateCheck = readList(i, "UpdateCheck", Path.Combine(ListsDir, ComboBox1.SelectedItem & ".wotmodslist"))
@@ -158,11 +158,11 @@ Public Class FormLists
         Dim ModCount As Integer = readList("Main", "Count", Path.Combine(ListsDir, ComboBox2.SelectedItem & ".wotmodslist"))
         ModLists.Clear()
         For i = 1 To ModCount
-            Dim ModDirectory As String = readList(i, "Name", Path.Combine(ListsDir, ComboBox2.SelectedItem & ".wotmodslist"))
-            Dim CurrMod As Modification = getModFromName(ModDirectory)
+            Dim ModName As String = readList(i, "Name", Path.Combine(ListsDir, ComboBox2.SelectedItem & ".wotmodslist"))
+            Dim CurrMod As Modification = getModFromName(ModName)
             If CurrMod Is Nothing Then
                 CurrMod = New Modification
-                CurrMod.Name = ModDirectory
+                CurrMod.Name = ModName
                 CurrMod.Group = readList(i, "Group", Path.Combine(ListsDir, ComboBox2.SelectedItem & ".wotmodslist"))
                 CurrMod.UpdateDownload = readList(i, "UpdateDownload", Path.Combine(ListsDir, ComboBox2.SelectedItem & ".wotmodslist"))
                 CurrMod.UpdateCheck = readList(i, "UpdateCheck", Path.Combine(ListsDir, ComboBox2.SelectedItem & ".wotmodslist"))
@@ -381,33 +381,33 @@ Public Class FormLists
             ' The file is rebuilt from scratch, so entries removed in the editor do not remain as
             ' stale numbered sections.
             File.Delete(SaveDialog.FileName)
-            Dim NDlList As Integer = 0
+            Dim ModCount As Integer = 0
             For Each item In NewSpisokListView.Items
-                NDlList += 1
-                saveList(NDlList, "Name", item.tag.name, SaveDialog.FileName)
+                ModCount += 1
+                saveList(ModCount, "Name", item.tag.name, SaveDialog.FileName)
 
-                saveList(NDlList, "Group", item.tag.Group, SaveDialog.FileName)
+                saveList(ModCount, "Group", item.tag.Group, SaveDialog.FileName)
 
-                saveList(NDlList, "UpdateDownload", item.tag.UpdateDownload, SaveDialog.FileName)
+                saveList(ModCount, "UpdateDownload", item.tag.UpdateDownload, SaveDialog.FileName)
 
-                saveList(NDlList, "UpdateCheck", item.tag.UpdateCheck, SaveDialog.FileName)
+                saveList(ModCount, "UpdateCheck", item.tag.UpdateCheck, SaveDialog.FileName)
 
                 ' The state is taken from the list view item, not from the Modification, so it
                 ' records what is ticked on screen.
-                saveList(NDlList, "Checked", item.Checked, SaveDialog.FileName)
+                saveList(ModCount, "Checked", item.Checked, SaveDialog.FileName)
 
                 ' Size is written only when the mod's file exists on disk. Placeholder entries for
                 ' missing mods get no Size key.
-                Dim size As String = item.tag.File
-                If File.Exists(size) Then
-                    Dim fSize As New FileInfo(size)
-                    saveList(NDlList, "Size", fSize.Length, SaveDialog.FileName)
+                Dim modFile As String = item.tag.File
+                If File.Exists(modFile) Then
+                    Dim fSize As New FileInfo(modFile)
+                    saveList(ModCount, "Size", fSize.Length, SaveDialog.FileName)
                 End If
             Next
 
             ' Entries are numbered from 1 to Count. Count is written after the loop, when the
             ' total is known, and the load handlers read exactly that many.
-            saveList("Main", "Count", NDlList, SaveDialog.FileName)
+            saveList("Main", "Count", ModCount, SaveDialog.FileName)
 
             saveList("Main", "Version", version, SaveDialog.FileName)
             saveList("Main", "UpdateDownload", UpdateDownload, SaveDialog.FileName)
@@ -461,7 +461,7 @@ Public Class FormLists
                 saveIni2(item.tag.Name, "Enabled", "True")
             End If
         Next
-        Form1.updateList()
+        Form1.UpdateList()
         MessageBox.Show("Выбранные моды из списка включены", "WoT Mod Manager", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         Me.Close()
@@ -483,7 +483,6 @@ Public Class FormLists
             form.TextBox1.AppendText(Environment.NewLine)
         Next
 
-        form.TextBox1.AppendText("")
         form.index = 5
         form.ShowDialog()
     End Sub
